@@ -147,7 +147,7 @@ Partial Public Class Form1
                             Lbl_status.UseStyleColors = True
                             Lbl_status.Text = "Enviando Archivo Validación de Aviso de Traslado..."
                             Lbl_status.Refresh()
-                            cliente.Execute("PUT " & archivo)
+                            cliente.UploadFile(My.Settings("ruta_envio") & "\" & archivo, archivo, FtpRemoteExists.Overwrite)
                             Lbl_status.Text = "Archivo Enviado..."
                             Lbl_status.Refresh()
                             Thread.Sleep(500)
@@ -163,7 +163,7 @@ Partial Public Class Form1
                                 End If
                             Next
                             If archivo_encontrado Then
-                                cliente.Execute("RETR /" & archivo_boleta_r)
+                                cliente.DownloadFile(My.Settings("ruta_recepcion") & "\" & archivo_boleta_r, archivo_boleta_r, True)
                                 Lbl_status.Style = MetroFramework.MetroColorStyle.Green
                                 Lbl_status.UseStyleColors = True
                                 Lbl_status.Text = "Archivo " & archivo_boleta_r & " Recibido..."

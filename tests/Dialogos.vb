@@ -68,6 +68,30 @@ Module Dialogos
         End With
     End Sub
 
+    ' Today's julian day: the extension of the files that can be sent.
+    ReadOnly Property Juliano As String = Date.Today.DayOfYear.ToString("000")
+
+    ' The stand-in server's folder (tests/run starts it with the account prueba/clave).
+    ReadOnly Property Servidor As String = Environment.GetEnvironmentVariable("VALIDACION_SERVIDOR")
+
+    ' A new local folder, named in both folder settings, with the stand-in server's account.
+    Function Conecta() As String
+        Dim carpeta = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Configura("localhost", "prueba", "clave", carpeta)
+        Return carpeta
+    End Function
+
+    ' Selects a file in Form1's local list and presses "Enviar >>>"; the dialogs are answered.
+    Function Envia(principal As Form1, archivo As String, Optional respuesta As Action(Of Form) = Nothing) As List(Of String)
+        principal.list_envio.SelectedItem = archivo
+        Return Atiende(Sub() principal.MetroButton2.PerformClick(), respuesta)
+    End Function
+
+    ' Double-clicks a list as a user does.
+    Sub Doble_clic(lista As ListBox)
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lista, {EventArgs.Empty})
+    End Sub
+
     ' Shows Form1 as the program starts it; the dialogs of its start are answered.
     Function Abre_principal(Optional textos As List(Of String) = Nothing) As Form1
         Dim principal As New Form1
