@@ -32,6 +32,7 @@ Partial Class frm_resultado
         Me.txt_resultado.ScrollBars = System.Windows.Forms.ScrollBars.Both
         Me.txt_resultado.Size = New System.Drawing.Size(754, 364)
         Me.txt_resultado.TabIndex = 0
+        Me.txt_resultado.TabStop = False
         Me.txt_resultado.WordWrap = False
         '
         'frm_resultado
@@ -47,7 +48,7 @@ Partial Class frm_resultado
         Me.Resizable = False
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Resultado"
         Me.ResumeLayout(False)
 
