@@ -22,14 +22,13 @@ Namespace Controls
         Public Property UseCustomForeColor As Boolean
         Public Property WrapToLine As Boolean
 
-        ' With UseStyleColors the label takes its style's colour as background.
         Public Property Style As MetroColorStyle
             Get
                 Return _style
             End Get
             Set(value As MetroColorStyle)
                 _style = value
-                If _useStyleColors Then BackColor = StyleColor(value)
+                Colorea()
             End Set
         End Property
 
@@ -39,9 +38,14 @@ Namespace Controls
             End Get
             Set(value As Boolean)
                 _useStyleColors = value
-                If value Then BackColor = StyleColor(_style)
+                Colorea()
             End Set
         End Property
+
+        ' With UseStyleColors the label takes its style's colour as background.
+        Private Sub Colorea()
+            If _useStyleColors Then BackColor = StyleColor(_style)
+        End Sub
     End Class
 
     Public Class MetroTextBox
