@@ -70,7 +70,7 @@ Partial Public Class Form1
 
     Sub llena_lista_remota()
         list_recepcion.Items.Clear()
-        Using cliente As New FluentFTP.FtpClient(My.Settings("host").ToString, My.Settings("user").ToString, My.Settings("password").ToString)
+        Using cliente As New FluentFTP.FtpClient(My.Settings("host").ToString, My.Settings("user").ToString, frm_settings.desprotege_texto(My.Settings("password").ToString))
             Try
                 cliente.Connect()
 
@@ -135,7 +135,7 @@ Partial Public Class Form1
         If Microsoft.VisualBasic.Right(archivo, 3) <> dia_juliano2.ToString Then
             MetroMessageBox.Show(Me, "El archivo debe ser del día de hoy" & vbCrLf & "y no debe ser un archivo .err para poderse enviar", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            Using cliente As New FluentFTP.FtpClient(My.Settings("host").ToString, My.Settings("user").ToString, My.Settings("password").ToString)
+            Using cliente As New FluentFTP.FtpClient(My.Settings("host").ToString, My.Settings("user").ToString, frm_settings.desprotege_texto(My.Settings("password").ToString))
                 Try
                     cliente.Connect()
 
@@ -171,7 +171,9 @@ Partial Public Class Form1
                             Else
                                 MetroMessageBox.Show(Me, "No se encontró el Archivo ERR intentar mas tarde...", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             End If
-
+                            cliente.Disconnect()
+                            cliente.Dispose()
+                            Exit Sub
                     End Select
 
                     Select Case Microsoft.VisualBasic.Left(archivo, 1).ToString
@@ -292,6 +294,7 @@ Partial Public Class Form1
                                 If cliente.FileExists(archivo_pec2) = False Then
                                     Thread.Sleep(500)
                                 Else
+                                    archivo_pec1 = archivo_pec2
                                     archivo_encontrado_pec = True
                                     Exit For
                                 End If
@@ -449,6 +452,7 @@ Partial Public Class Form1
                                 If cliente.FileExists(archivo_pec2) = False Then
                                     Thread.Sleep(500)
                                 Else
+                                    archivo_pec1 = archivo_pec2
                                     archivo_encontrado_pec = True
                                     Exit For
                                 End If
@@ -531,7 +535,7 @@ Partial Public Class Form1
     Sub recibe_archivo(archivo As String)
         Lbl_status.Text = ""
         Lbl_status.Refresh()
-        Using cliente As New FluentFTP.FtpClient(My.Settings("host").ToString, My.Settings("user").ToString, My.Settings("password").ToString)
+        Using cliente As New FluentFTP.FtpClient(My.Settings("host").ToString, My.Settings("user").ToString, frm_settings.desprotege_texto(My.Settings("password").ToString))
             Try
                 cliente.Connect()
                 cliente.DownloadFile(My.Settings("ruta_recepcion").ToString & "\" & archivo, archivo, True)
@@ -561,15 +565,17 @@ Partial Public Class Form1
     End Sub
 
     Sub parsea_archivo(archivo As String)
+        Dim tr As StreamReader = Nothing
+        Dim cn As SQLiteConnection = Nothing
         Try
             Dim ruta_local As String = My.Settings("ruta_recepcion") & "\" & archivo
             mensaje = "Sistema de Validación DRAVEREL" & vbCrLf
             mensaje &= "Fecha: " & Date.Now.ToString("dd/MM/yyyy hh:mm:ss zzz")
             mensaje &= " -- Respuesta de Archivo de Validación SAT: " & archivo & vbCrLf
 
-            Dim tr As StreamReader = File.OpenText(ruta_local)
+            tr = File.OpenText(ruta_local)
             Dim linea As String
-            Dim cn As New SQLiteConnection("Data Source=" & Application.StartupPath & "\errores_m3.db")
+            cn = New SQLiteConnection("Data Source=" & Application.StartupPath & "\errores_m3.db")
             cn.Open()
             mensaje &= "Pedimento Registro Linea Campo Número Descripcion" & vbCrLf
             mensaje &= "--------------------------------------------------------------------" & vbCrLf
@@ -610,19 +616,24 @@ Partial Public Class Form1
             ventana_resultados.ShowDialog()
         Catch ex As Exception
             MetroMessageBox.Show(Me, ex.Message, "Atención", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If tr IsNot Nothing Then tr.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
     End Sub
 
     Sub parsea_archivo_peca(archivo As String)
+        Dim tr As StreamReader = Nothing
+        Dim cn As SQLiteConnection = Nothing
         Try
             Dim ruta_local As String = My.Settings("ruta_recepcion") & "\" & archivo
             mensaje = "Sistema de Validación DRAVEREL" & vbCrLf
             mensaje &= "Fecha: " & Date.Now.ToString("dd/MM/yyyy hh:mm:ss zzz")
             mensaje &= " -- Respuesta de Archivo de Pago Electronico Centralizado Aduanero: " & archivo & vbCrLf
 
-            Dim tr As StreamReader = File.OpenText(ruta_local)
+            tr = File.OpenText(ruta_local)
             Dim linea As String
-            Dim cn As New SQLiteConnection("Data Source=" & Application.StartupPath & "\errores_m3.db")
+            cn = New SQLiteConnection("Data Source=" & Application.StartupPath & "\errores_m3.db")
             cn.Open()
             mensaje &= "Aduana Patente Pedimento Error Descripcion" & vbCrLf
             mensaje &= "--------------------------------------------------------------------" & vbCrLf
@@ -658,19 +669,24 @@ Partial Public Class Form1
             ventana_resultados.ShowDialog()
         Catch ex As Exception
             MetroMessageBox.Show(Me, ex.Message, "Atención", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If tr IsNot Nothing Then tr.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
     End Sub
 
     Sub parsea_archivo_peca_nopedimento(archivo As String)
+        Dim tr As StreamReader = Nothing
+        Dim cn As SQLiteConnection = Nothing
         Try
             Dim ruta_local As String = My.Settings("ruta_recepcion") & "\" & archivo
             mensaje = "Sistema de Validación DRAVEREL" & vbCrLf
             mensaje &= "Fecha: " & Date.Now.ToString("dd/MM/yyyy hh:mm:ss zzz")
             mensaje &= " -- Respuesta de Archivo de Pago Electronico Centralizado Aduanero: " & archivo & vbCrLf
 
-            Dim tr As StreamReader = File.OpenText(ruta_local)
+            tr = File.OpenText(ruta_local)
             Dim linea As String
-            Dim cn As New SQLiteConnection("Data Source=" & Application.StartupPath & "\errores_m3.db")
+            cn = New SQLiteConnection("Data Source=" & Application.StartupPath & "\errores_m3.db")
             cn.Open()
             mensaje &= "Aduana Patente Pedimento Error Descripcion" & vbCrLf
             mensaje &= "--------------------------------------------------------------------" & vbCrLf
@@ -705,6 +721,9 @@ Partial Public Class Form1
             ventana_resultados.ShowDialog()
         Catch ex As Exception
             MetroMessageBox.Show(Me, ex.Message, "Atención", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If tr IsNot Nothing Then tr.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
     End Sub
 

@@ -22,7 +22,7 @@ Public Class frm_settings
         End If
 
         If My.Settings.Item("password") <> Nothing Then
-            txt_password.Text = My.Settings.Item("password").ToString
+            txt_password.Text = desprotege_texto(My.Settings.Item("password").ToString)
         End If
 
         If My.Settings.Item("ruta_envio") <> Nothing Then
@@ -52,17 +52,20 @@ Public Class frm_settings
 
     Private Sub txt_verificar_Click(sender As Object, e As EventArgs) Handles txt_verificar.Click
         Try
-            Dim ftpClientSSL As New FluentFTP.FtpClient(txt_host.Text, txt_user.Text, txt_password.Text, 0, Nothing, Nothing)
+            Using ftpClientSSL As New FluentFTP.FtpClient(txt_host.Text, txt_user.Text, txt_password.Text, 0, Nothing, Nothing)
+                ftpClientSSL.Config.EncryptionMode = FluentFTP.FtpEncryptionMode.Explicit
+                AddHandler ftpClientSSL.ValidateCertificate, AddressOf OnValidateCertificate
 
-            ftpClientSSL.Connect()
+                ftpClientSSL.Connect()
 
-            Dim directorio As String
-            directorio = ftpClientSSL.GetWorkingDirectory
+                Dim directorio As String
+                directorio = ftpClientSSL.GetWorkingDirectory
 
-            MetroFramework.MetroMessageBox.Show(Me, "Conexión al Servidor " & "DRAVEREL via SSL Exitosa!" & " en el directorio: " & directorio & vbCrLf & "Tipo de Server: " & ftpClientSSL.SystemType & vbCrLf &
-                                            "Encriptación: " & ftpClientSSL.Config.SslProtocols.ToString(), "Atención", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ftpClientSSL.Disconnect()
-            ftpClientSSL.Dispose()
+                MetroFramework.MetroMessageBox.Show(Me, "Conexión al Servidor " & "DRAVEREL via SSL Exitosa!" & " en el directorio: " & directorio & vbCrLf & "Tipo de Server: " & ftpClientSSL.SystemType & vbCrLf &
+                                                "Encriptación: " & ftpClientSSL.Config.SslProtocols.ToString(), "Atención", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                ftpClientSSL.Disconnect()
+                ftpClientSSL.Dispose()
+            End Using
         Catch ex As System.TimeoutException
             MetroFramework.MetroMessageBox.Show(Me, ex.Message & vbCrLf & "Fuente: " & ex.Source, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Catch fx As FluentFTP.Exceptions.FtpCommandException
@@ -97,7 +100,7 @@ Public Class frm_settings
             Try
                 My.Settings.Item("host") = txt_host.Text
                 My.Settings.Item("user") = txt_user.Text
-                My.Settings.Item("password") = txt_password.Text
+                My.Settings.Item("password") = protege_texto(txt_password.Text)
                 My.Settings.Item("ruta_envio") = txt_ruta_envio.Text
                 My.Settings.Item("ruta_recepcion") = txt_ruta_recepcion.Text
                 If chk_prevalida_pec.Checked = True Then
@@ -125,5 +128,23 @@ Public Class frm_settings
     Function desencripta_texto(ByVal cadena As String) As String
         Dim Buffer As Byte() = Convert.FromBase64String(cadena)
         Return System.Text.Encoding.Unicode.GetString(Buffer)
+    End Function
+
+    ' The server password is kept protected for the user of this machine (DPAPI).
+    Shared Function protege_texto(ByVal cadena As String) As String
+        Dim Buffer As Byte() = System.Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.Unicode.GetBytes(cadena), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser)
+        Return Convert.ToBase64String(Buffer)
+    End Function
+
+    ' A password saved before in clear text is read as it is.
+    Shared Function desprotege_texto(ByVal cadena As String) As String
+        Try
+            Dim Buffer As Byte() = System.Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(cadena), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser)
+            Return System.Text.Encoding.Unicode.GetString(Buffer)
+        Catch ex As FormatException
+            Return cadena
+        Catch ex As System.Security.Cryptography.CryptographicException
+            Return cadena
+        End Try
     End Function
 End Class

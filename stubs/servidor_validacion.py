@@ -4,6 +4,9 @@ every uploaded file with the answer files the client waits for, computed by a pl
 
 Usage: servidor_validacion.py USER PASSWORD FOLDER
 
+It takes plain FTP and explicit FTPS (AUTH TLS) alike, with a self-signed certificate for localhost that
+it writes to FOLDER.crt (its key to FOLDER.key) at its first start, and prints whether each login came over TLS.
+
 USER/PASSWORD/FOLDER is the sending account. The account the client uses to look up files sent
 before (usuario_consulta) is served read-only on a folder of its own, where every received `m` file is
 filed as /Dia<yy><julian day>/Aduana64/<name>.
@@ -17,11 +20,12 @@ import datetime
 import hashlib
 import os
 import re
+import subprocess
 import sys
 import tempfile
 
 from pyftpdlib.authorizers import DummyAuthorizer
-from pyftpdlib.handlers import FTPHandler
+from pyftpdlib.handlers import TLS_FTPHandler
 from pyftpdlib.servers import FTPServer
 
 CONSULTA_USER, CONSULTA_PASSWORD = "usuario_consulta", "<PASSWORD>"
@@ -89,13 +93,14 @@ def answers(name, text):
     if low.startswith("m"):
         return {"k" + name[1:]: ["Archivo %s recibido: %d registros" % (name, len(recs))],
                 name[:9] + "err": errores(recs)}
+    # the payment answer's letter takes the case of the uploaded name's first letter
+    pago_letra = str.upper if name[0].isupper() else str.lower
+    if low[:2] in ("ea", "eb"):
+        return {"r" + name[-12:]: boleta(recs)}
     if low.startswith("e"):
-        out = {"k" + name: prevalidacion(name, recs), "a" + name[-11:]: pago(recs, "30", "40")}
-        if low[:2] in ("ea", "eb"):
-            out["r" + name[-12:]] = boleta(recs)
-        return out
+        return {"k" + name: prevalidacion(name, recs), pago_letra("a") + name[-11:]: pago(recs, "30", "40")}
     if low.startswith("n"):
-        return {"k" + name: prevalidacion(name, recs), "j" + name[-11:]: pago(recs, "80", "90")}
+        return {"k" + name: prevalidacion(name, recs), pago_letra("j") + name[-11:]: pago(recs, "80", "90")}
     if low.startswith("d"):
         return {name[:11] + "p": ["Archivo %s recibido: %d registros" % (name, len(recs))],
                 name[:9] + "err": errores(recs)}
@@ -104,8 +109,11 @@ def answers(name, text):
     return {}
 
 
-class Handler(FTPHandler):
+class Handler(TLS_FTPHandler):
     consulta = None
+
+    def on_login(self, username):
+        print("login %s over %s" % (username, "TLS" if self._ssl_established else "plain"), flush=True)
 
     def on_file_received(self, file):
         if self.username == CONSULTA_USER:
@@ -127,6 +135,11 @@ class Handler(FTPHandler):
 def main():
     user, password, folder = sys.argv[1:4]
     os.makedirs(folder, exist_ok=True)
+    if not os.path.exists(folder + ".crt"):
+        subprocess.run(["openssl", "req", "-x509", "-newkey", "rsa:2048", "-nodes", "-days", "3650", "-subj", "/CN=localhost",
+                        "-addext", "subjectAltName=DNS:localhost", "-keyout", folder + ".key", "-out", folder + ".crt"],
+                       check=True, capture_output=True)
+    Handler.certfile, Handler.keyfile = folder + ".crt", folder + ".key"
     Handler.consulta = tempfile.mkdtemp(prefix="consulta_")
     authorizer = DummyAuthorizer()
     authorizer.add_user(user, password, folder, perm="elradfmwMT")

@@ -74,10 +74,11 @@ Module Dialogos
     ' The stand-in server's folder (tests/run starts it with the account prueba/clave).
     ReadOnly Property Servidor As String = Environment.GetEnvironmentVariable("VALIDACION_SERVIDOR")
 
-    ' A new local folder, named in both folder settings, with the stand-in server's account.
+    ' A new local folder, named in both folder settings, with the stand-in server's account (its password kept
+    ' as the settings dialog keeps it).
     Function Conecta() As String
         Dim carpeta = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
-        Configura("localhost", "prueba", "clave", carpeta)
+        Configura("localhost", "prueba", frm_settings.protege_texto("clave"), carpeta)
         Return carpeta
     End Function
 

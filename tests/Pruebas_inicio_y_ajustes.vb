@@ -38,6 +38,7 @@ Public Class Pruebas_inicio_y_ajustes
             Assert.Equal(carpeta, guardados.ruta_envio)
             Assert.Equal(carpeta, guardados.ruta_recepcion)
             Assert.Equal("YwBsAGEAdgBlADEA", guardados.password_bancos)
+            Assert.NotEqual("secreto", guardados.password)
 
             Dim leidos As String() = Nothing
             Atiende(Sub() principal.MetroButton1.PerformClick(),

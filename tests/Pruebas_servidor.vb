@@ -39,6 +39,7 @@ Public Class Pruebas_servidor
         End With
         Dim archivo = "e2222222." & Juliano
         File.WriteAllText(Path.Combine(carpeta, archivo), "500|1|3470|2222222|470" & vbCrLf)
+        File.WriteAllText(Path.Combine(carpeta, "E8888888." & Juliano), "500|1|3470|8888888|470" & vbCrLf)
         Using principal = Abre_principal()
             Dim textos = Envia(principal, archivo, Sub(d) Acepta(d, If(d.Controls.OfType(Of TextBox).Any(), "mala", Nothing)))
             Assert.Contains(textos, Function(t) t.Contains("Password Incorrecto"))
@@ -47,18 +48,22 @@ Public Class Pruebas_servidor
             Envia(principal, archivo, Sub(d) Acepta(d, If(d.Controls.OfType(Of TextBox).Any(), "banco", Nothing)))
             Assert.Equal({"304734702222222"}, File.ReadAllLines(Path.Combine(carpeta, "a2222222." & Juliano)))
             Assert.True(File.Exists(Path.Combine(carpeta, "k" & archivo)))
+
+            ' the server names the answer to an upper-case file A…
+            Envia(principal, "E8888888." & Juliano, Sub(d) Acepta(d, If(d.Controls.OfType(Of TextBox).Any(), "banco", Nothing)))
+            Assert.Equal({"304734708888888"}, File.ReadAllLines(Path.Combine(carpeta, "A8888888." & Juliano)))
         End Using
     End Sub
 
     <Fact>
-    Sub Aviso_de_traslado_baja_la_boleta_y_sigue_como_PECA()
+    Sub Aviso_de_traslado_baja_la_boleta_y_termina()
         Dim carpeta = Conecta()
         Dim archivo = "ea3333333." & Juliano
         File.WriteAllText(Path.Combine(carpeta, archivo), "500|1|3470|3333333|470" & vbCrLf)
         Using principal = Abre_principal()
-            Envia(principal, archivo)
+            Assert.Empty(Envia(principal, archivo))
             Assert.Equal({"3333333 ACEPTADO"}, File.ReadAllLines(Path.Combine(carpeta, "ra3333333." & Juliano)))
-            Assert.True(File.Exists(Path.Combine(carpeta, "a3333333." & Juliano)))
+            Assert.Equal("Archivo ra3333333." & Juliano & " Recibido...", principal.Lbl_status.Text)
         End Using
     End Sub
 
@@ -66,13 +71,14 @@ Public Class Pruebas_servidor
     Sub Cartas_cupo_RFE_y_no_pedimentos_bajan_sus_respuestas()
         Dim carpeta = Conecta()
         validacion_3_0_draverel.My.MySettings.Default.prevalida_pec = True
-        For Each archivo In {"d4444444.", "x5555555.", "n6666666."}
+        For Each archivo In {"d4444444.", "x5555555.", "n6666666.", "N9999999."}
             File.WriteAllText(Path.Combine(carpeta, archivo & Juliano), "500|1|3470|4444444|470|" & vbCrLf)
         Next
         Using principal = Abre_principal()
             Envia(principal, "d4444444." & Juliano)
             Envia(principal, "x5555555." & Juliano)
             Envia(principal, "n6666666." & Juliano)
+            Envia(principal, "N9999999." & Juliano)
         End Using
         Assert.True(File.Exists(Path.Combine(carpeta, "d4444444." & Juliano.Substring(0, 2) & "p")))
         Assert.True(File.Exists(Path.Combine(carpeta, "d4444444.err")))
@@ -80,6 +86,7 @@ Public Class Pruebas_servidor
         Dim rechazo = File.ReadAllLines(Path.Combine(carpeta, "j6666666." & Juliano)).Single()
         Assert.Equal({"90", "3470", "47", "006"}, {rechazo.Substring(0, 2), rechazo.Substring(3, 4), rechazo.Substring(17, 2), rechazo.Substring(23, 3)})
         Assert.True(File.Exists(Path.Combine(carpeta, "kn6666666." & Juliano)))
+        Assert.StartsWith("90", File.ReadAllText(Path.Combine(carpeta, "J9999999." & Juliano)))
     End Sub
 
     <Fact>
@@ -131,6 +138,8 @@ Public Class Pruebas_servidor
                                  End Sub)
             Assert.Contains(textos, Function(t) t.Contains("en el directorio: /" & vbCrLf & "Tipo de Server: UNIX"))
             Assert.Contains(textos, Function(t) t.StartsWith("Error|") AndAlso t.Contains("Authentication failed"))
+            ' the password went over TLS
+            Assert.EndsWith("login prueba over TLS", File.ReadAllLines(Servidor & ".log").Last(Function(l) l.StartsWith("login ")))
         End Using
     End Sub
 
