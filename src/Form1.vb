@@ -545,8 +545,8 @@ Partial Public Class Form1
                 Lbl_status.Refresh()
             Catch e As FluentFTP.Exceptions.FtpException
                 MetroMessageBox.Show(Me, e.Message & vbCrLf & " Código de Error:" & e.Source, "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            Catch a As TimeoutException
-                MetroMessageBox.Show(Me, a.Message & vbCrLf & "Fuente: " & a.Source, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Catch ex As TimeoutException
+                MetroMessageBox.Show(Me, ex.Message & vbCrLf & "Fuente: " & ex.Source, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Catch w32ex As Win32Exception
                 MetroMessageBox.Show(Me, w32ex.Message & vbCrLf & "Código de Error:" & vbCrLf & w32ex.ErrorCode.ToString & " Native Error:" &
                                        w32ex.NativeErrorCode.ToString, "Atención", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -728,9 +728,8 @@ Partial Public Class Form1
     End Sub
 
     Function desencripta_texto(cadena As String) As String
-        Dim ArrayCts As Byte() = Convert.FromBase64String(cadena)
-        Dim CtsClr As String = Encoding.Unicode.GetString(ArrayCts)
-        Return CtsClr
+        Dim Buffer As Byte() = Convert.FromBase64String(cadena)
+        Return Encoding.Unicode.GetString(Buffer)
     End Function
 
     Public Function checa_password_bancos() As Boolean
@@ -757,15 +756,15 @@ Partial Public Class Form1
             Try
                 cliente.Connect()
                 Dim year As Integer = Date.Today.Year
-                Dim ao As Integer = Format(Date.Today, "yy")
-                Dim año_anterior As Date = "#1/1/" & year & "#"
-                Dim dia_juliano As String = Format(DateDiff("d", año_anterior, Date.Today, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1, "000")
-                If cliente.FileExists("/Dia" & ao & dia_juliano & "/Aduana64/" & archivo) Then
+                Dim año As Integer = Format(Date.Today, "yy")
+                Dim primero_de_año As Date = "#1/1/" & year & "#"
+                Dim dia_juliano As String = Format(DateDiff("d", primero_de_año, Date.Today, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1, "000")
+                If cliente.FileExists("/Dia" & año & dia_juliano & "/Aduana64/" & archivo) Then
                     busca_archivo_enviado = True
                     cliente.Dispose()
                     Exit Function
                 End If
-                If cliente.FileExists("/Dia" & ao & dia_juliano & "/Aduana84/" & archivo) Then
+                If cliente.FileExists("/Dia" & año & dia_juliano & "/Aduana84/" & archivo) Then
                     busca_archivo_enviado = True
                     cliente.Dispose()
                     Exit Function

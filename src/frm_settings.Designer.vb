@@ -25,7 +25,7 @@ Partial Class frm_settings
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frm_settings))
         Me.MetroTile1 = New MetroFramework.Controls.MetroTile()
-        Me.txt_verificar = New MetroFramework.Controls.MetroButton()
+        Me.btn_verificar = New MetroFramework.Controls.MetroButton()
         Me.txt_password = New MetroFramework.Controls.MetroTextBox()
         Me.txt_user = New MetroFramework.Controls.MetroTextBox()
         Me.txt_host = New MetroFramework.Controls.MetroTextBox()
@@ -62,7 +62,7 @@ Partial Class frm_settings
         'MetroTile1
         '
         Me.MetroTile1.ActiveControl = Nothing
-        Me.MetroTile1.Controls.Add(Me.txt_verificar)
+        Me.MetroTile1.Controls.Add(Me.btn_verificar)
         Me.MetroTile1.Controls.Add(Me.txt_password)
         Me.MetroTile1.Controls.Add(Me.txt_user)
         Me.MetroTile1.Controls.Add(Me.txt_host)
@@ -77,14 +77,14 @@ Partial Class frm_settings
         Me.MetroTile1.Text = "Servidor"
         Me.MetroTile1.UseSelectable = True
         '
-        'txt_verificar
+        'btn_verificar
         '
-        Me.txt_verificar.Location = New System.Drawing.Point(105, 92)
-        Me.txt_verificar.Name = "txt_verificar"
-        Me.txt_verificar.Size = New System.Drawing.Size(129, 24)
-        Me.txt_verificar.TabIndex = 3
-        Me.txt_verificar.Text = "Verificar Conexión"
-        Me.txt_verificar.UseSelectable = True
+        Me.btn_verificar.Location = New System.Drawing.Point(105, 92)
+        Me.btn_verificar.Name = "btn_verificar"
+        Me.btn_verificar.Size = New System.Drawing.Size(129, 24)
+        Me.btn_verificar.TabIndex = 3
+        Me.btn_verificar.Text = "Verificar Conexión"
+        Me.btn_verificar.UseSelectable = True
         '
         'txt_password
         '
@@ -424,7 +424,7 @@ Partial Class frm_settings
     Friend WithEvents MetroLabel2 As MetroFramework.Controls.MetroLabel
     Friend WithEvents MetroLabel1 As MetroFramework.Controls.MetroLabel
     Friend WithEvents MetroLabel3 As MetroFramework.Controls.MetroLabel
-    Friend WithEvents txt_verificar As MetroFramework.Controls.MetroButton
+    Friend WithEvents btn_verificar As MetroFramework.Controls.MetroButton
     Friend WithEvents MetroTile2 As MetroFramework.Controls.MetroTile
     Friend WithEvents MetroButton2 As MetroFramework.Controls.MetroButton
     Friend WithEvents MetroButton1 As MetroFramework.Controls.MetroButton

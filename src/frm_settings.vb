@@ -50,7 +50,7 @@ Public Class frm_settings
         End If
     End Sub
 
-    Private Sub txt_verificar_Click(sender As Object, e As EventArgs) Handles txt_verificar.Click
+    Private Sub btn_verificar_Click(sender As Object, e As EventArgs) Handles btn_verificar.Click
         Try
             Using ftpClientSSL As New FluentFTP.FtpClient(txt_host.Text, txt_user.Text, txt_password.Text, 0, Nothing, Nothing)
                 ftpClientSSL.Config.EncryptionMode = FluentFTP.FtpEncryptionMode.Explicit

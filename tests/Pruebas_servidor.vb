@@ -131,9 +131,9 @@ Public Class Pruebas_servidor
                                  Sub(dialogo)
                                      Dim ajustes = TryCast(dialogo, frm_settings)
                                      If ajustes Is Nothing Then Acepta(dialogo) : Return
-                                     ajustes.txt_verificar.PerformClick()
+                                     ajustes.btn_verificar.PerformClick()
                                      ajustes.txt_password.Text = "mala"
-                                     ajustes.txt_verificar.PerformClick()
+                                     ajustes.btn_verificar.PerformClick()
                                      ajustes.Close()
                                  End Sub)
             Assert.Contains(textos, Function(t) t.Contains("en el directorio: /" & vbCrLf & "Tipo de Server: UNIX"))
