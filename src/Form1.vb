@@ -21,8 +21,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        lbl_version.Text = "Version: " & Application.ProductVersion.ToString
-        If My.Settings.host.ToString = "" Or My.Settings.user.ToString = "" Or My.Settings.password.ToString = "" Or My.Settings.ruta_envio.ToString = "" Or My.Settings.ruta_recepcion.ToString = "" Then
+        lbl_version.Text = "Version: " & Application.ProductVersion
+        If My.Settings.host = "" Or My.Settings.user = "" Or My.Settings.password = "" Or My.Settings.ruta_envio = "" Or My.Settings.ruta_recepcion = "" Then
             MetroMessageBox.Show(Me, "Por favor, ingresa todos los datos de la configuración" & vbCrLf & "antes de utilizar el sistema. Gracias!", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             combo_filtro.SelectedIndex = 0
@@ -39,7 +39,7 @@ Partial Public Class Form1
                 MetroMessageBox.Show(Me, "Selecciona el Tipo de Archivo para desplegar en la lista", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
-            Dim ruta_local As String = My.Settings.ruta_envio.ToString
+            Dim ruta_local As String = My.Settings.ruta_envio
             Dim Folder As New DirectoryInfo(ruta_local)
             Dim i As FileInfo
             Dim Archivos() As FileInfo = Folder.GetFiles(filtro)
@@ -124,22 +124,21 @@ Partial Public Class Form1
     Private Sub list_envio_DoubleClick(sender As Object, e As EventArgs) Handles list_envio.DoubleClick
         password_correcto = False
         If list_envio.SelectedIndex = -1 Then Exit Sub
-        Dim archivo_enviar As String = list_envio.SelectedItem.ToString
-        envia_archivo(archivo_enviar)
+        envia_archivo(list_envio.SelectedItem.ToString)
     End Sub
 
     Sub envia_archivo(archivo As String)
         Lbl_status.Text = ""
         Lbl_status.Refresh()
 
-        If Microsoft.VisualBasic.Right(archivo, 3) <> dia_juliano2.ToString Then
+        If Microsoft.VisualBasic.Right(archivo, 3) <> dia_juliano2 Then
             MetroMessageBox.Show(Me, "El archivo debe ser del día de hoy" & vbCrLf & "y no debe ser un archivo .err para poderse enviar", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             Using cliente As New FluentFTP.FtpClient(My.Settings("host").ToString, My.Settings("user").ToString, frm_settings.desprotege_texto(My.Settings("password").ToString))
                 Try
                     cliente.Connect()
 
-                    Dim tipo_archivo As String = Microsoft.VisualBasic.Left(archivo, 2).ToString
+                    Dim tipo_archivo As String = Microsoft.VisualBasic.Left(archivo, 2)
                     Select Case tipo_archivo
                         Case "EA", "ea", "EB", "eb"
                             Dim archivo_boleta_r As String = "r" & Microsoft.VisualBasic.Right(archivo, 12)
@@ -176,9 +175,9 @@ Partial Public Class Form1
                             Exit Sub
                     End Select
 
-                    Select Case Microsoft.VisualBasic.Left(archivo, 1).ToString
+                    Select Case Microsoft.VisualBasic.Left(archivo, 1)
                         Case "m", "M"
-                            If Microsoft.VisualBasic.Right(archivo, 3).ToString = "err" Then
+                            If Microsoft.VisualBasic.Right(archivo, 3) = "err" Then
                                 MetroMessageBox.Show(Me, "No se pueden enviar archivos de respuesta...", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 cliente.Disconnect()
                                 cliente.Dispose()
@@ -241,7 +240,7 @@ Partial Public Class Form1
                         Case "e", "E"
                             If My.Settings("password_bancos").ToString <> "" Then
                                 Dim pass As String = InputBox("Teclee el password Bancario", "Atencion")
-                                If pass <> desencripta_texto(My.Settings.password_bancos.ToString) Then
+                                If pass <> desencripta_texto(My.Settings.password_bancos) Then
                                     MsgBox("Password Incorrecto...", MsgBoxStyle.Critical, "Atencion")
                                     Exit Select
                                 End If
@@ -310,7 +309,7 @@ Partial Public Class Form1
                             End If
 
                         Case "d", "D"
-                            If Microsoft.VisualBasic.Right(archivo, 3).ToString = "err" Then
+                            If Microsoft.VisualBasic.Right(archivo, 3) = "err" Then
                                 MetroMessageBox.Show(Me, "No se pueden enviar archivos de respuesta...", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 cliente.Disconnect()
                                 cliente.Dispose()
@@ -368,7 +367,7 @@ Partial Public Class Form1
                             End If
 
                         Case "x", "X"
-                            If Microsoft.VisualBasic.Right(archivo, 3).ToString = "err" Then
+                            If Microsoft.VisualBasic.Right(archivo, 3) = "err" Then
                                 MetroMessageBox.Show(Me, "No se pueden enviar archivos de respuesta...", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 cliente.Disconnect()
                                 cliente.Dispose()
@@ -489,8 +488,7 @@ Partial Public Class Form1
 
     Private Sub MetroButton2_Click(sender As Object, e As EventArgs) Handles MetroButton2.Click
         If Not list_envio.SelectedIndex = -1 Then
-            Dim archivo_enviar As String = list_envio.SelectedItem.ToString
-            envia_archivo(archivo_enviar)
+            envia_archivo(list_envio.SelectedItem.ToString)
         Else
             MetroMessageBox.Show(Me, "Selecciona tu archivo primero...", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
@@ -525,8 +523,7 @@ Partial Public Class Form1
 
     Private Sub MetroButton3_Click(sender As Object, e As EventArgs) Handles MetroButton3.Click
         If Not list_recepcion.SelectedIndex = -1 Then
-            Dim archivo_bajar As String = list_recepcion.SelectedItem.ToString
-            recibe_archivo(archivo_bajar)
+            recibe_archivo(list_recepcion.SelectedItem.ToString)
         Else
             MetroMessageBox.Show(Me, "Selecciona tu archivo primero...", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
@@ -560,8 +557,7 @@ Partial Public Class Form1
 
     Private Sub list_recepcion_DoubleClick(sender As Object, e As EventArgs) Handles list_recepcion.DoubleClick
         If list_recepcion.SelectedIndex = -1 Then Exit Sub
-        Dim archivo_bajar As String = list_recepcion.SelectedItem.ToString
-        recibe_archivo(archivo_bajar)
+        recibe_archivo(list_recepcion.SelectedItem.ToString)
     End Sub
 
     Sub parsea_archivo(archivo As String)

@@ -58,10 +58,7 @@ Public Class frm_settings
 
                 ftpClientSSL.Connect()
 
-                Dim directorio As String
-                directorio = ftpClientSSL.GetWorkingDirectory
-
-                MetroFramework.MetroMessageBox.Show(Me, "Conexión al Servidor " & "DRAVEREL via SSL Exitosa!" & " en el directorio: " & directorio & vbCrLf & "Tipo de Server: " & ftpClientSSL.SystemType & vbCrLf &
+                MetroFramework.MetroMessageBox.Show(Me, "Conexión al Servidor DRAVEREL via SSL Exitosa! en el directorio: " & ftpClientSSL.GetWorkingDirectory & vbCrLf & "Tipo de Server: " & ftpClientSSL.SystemType & vbCrLf &
                                                 "Encriptación: " & ftpClientSSL.Config.SslProtocols.ToString(), "Atención", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ftpClientSSL.Disconnect()
                 ftpClientSSL.Dispose()
